@@ -1,9 +1,9 @@
 Option Strict On
 Option Explicit On
 
-Imports System.Data.EntityClient
-Imports System.Data.Objects
-Imports System.Data.Objects.DataClasses
+Imports System.Data.Entity.Core.EntityClient
+Imports System.Data.Entity.Core.Objects
+Imports System.Data.Entity.Core.Objects.DataClasses
 
 Public Partial Class NORTHWNDEntities
     Inherits ObjectContext
