@@ -5,6 +5,9 @@ Imports System.Data.Entity.Core.EntityClient
 Imports System.Data.Entity.Core.Objects
 Imports System.Data.Entity.Core.Objects.DataClasses
 
+<Assembly: EdmSchemaAttribute()>
+<Assembly: EdmRelationshipAttribute("NORTHWNDModel", "FK_Products_Categories", "Categories", Global.System.Data.Entity.Core.Metadata.Edm.RelationshipMultiplicity.ZeroOrOne, GetType(Categories), "Products", Global.System.Data.Entity.Core.Metadata.Edm.RelationshipMultiplicity.Many, GetType(Products), True)>
+
 Public Partial Class NORTHWNDEntities
     Inherits ObjectContext
     #Region "Construtores"
