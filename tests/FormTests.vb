@@ -17,6 +17,12 @@ Public Class FormTests
         End Sub
     End Class
 
+    ' Every category of NORTHWND.sql with its products, as the list shows them.
+    Private Shared ReadOnly CategoriesWithProducts As String() =
+        {"Categoria : Beverages" & vbCrLf, "Produtos: Código / Nome ", "1 - Chai", "2 - Chang",
+         "Categoria : Condiments" & vbCrLf, "Produtos: Código / Nome ", "3 - Aniseed Syrup", "4 - Chef Anton's Gumbo Mix",
+         "Categoria : Confections" & vbCrLf, "Produtos: Código / Nome "}
+
     ' Clicks one of Form1's buttons and returns the list's lines and the number of queries that the click ran.
     Private Shared Function Click(button As String, ByRef queries As Integer) As String()
         Dim counter As New QueryCounter
@@ -55,9 +61,7 @@ Public Class FormTests
     Public Sub LazyLoadingOnListsEachCategoryWithItsProductsByOneQueryEach()
         Dim queries As Integer
         Dim lines = Click("btnCarregar", queries)
-        Assert.Equal({"Categoria : Beverages" & vbCrLf, "Produtos: Código / Nome ", "1 - Chai", "2 - Chang",
-                      "Categoria : Condiments" & vbCrLf, "Produtos: Código / Nome ", "3 - Aniseed Syrup", "4 - Chef Anton's Gumbo Mix",
-                      "Categoria : Confections" & vbCrLf, "Produtos: Código / Nome "}, lines)
+        Assert.Equal(CategoriesWithProducts, lines)
         Assert.Equal(4, queries)
     End Sub
 
@@ -75,9 +79,7 @@ Public Class FormTests
     Public Sub EagerLoadingListsEachCategoryWithItsProductsInOneQuery()
         Dim queries As Integer
         Dim lines = Click("btnCarregar3", queries)
-        Assert.Equal({"Categoria : Beverages" & vbCrLf, "Produtos: Código / Nome ", "1 - Chai", "2 - Chang",
-                      "Categoria : Condiments" & vbCrLf, "Produtos: Código / Nome ", "3 - Aniseed Syrup", "4 - Chef Anton's Gumbo Mix",
-                      "Categoria : Confections" & vbCrLf, "Produtos: Código / Nome "}, lines)
+        Assert.Equal(CategoriesWithProducts, lines)
         Assert.Equal(1, queries)
     End Sub
 End Class
