@@ -12,7 +12,7 @@ Public Class FormTests
     Private Class QueryCounter
         Inherits DbCommandInterceptor
         Public Count As Integer
-        Public Overrides Sub ReaderExecuting(command As DbCommand, interceptionContext As DbCommandInterceptionContext(Of DbDataReader))
+        Public Overrides Sub ReaderExecuting(ByVal command As DbCommand, ByVal interceptionContext As DbCommandInterceptionContext(Of DbDataReader))
             Count += 1
         End Sub
     End Class
@@ -24,7 +24,7 @@ Public Class FormTests
          "Categoria : Confections" & vbCrLf, "Produtos: Código / Nome "}
 
     ' Clicks one of Form1's buttons and returns the list's lines and the number of queries that the click ran.
-    Private Shared Function Click(button As String, ByRef queries As Integer) As String()
+    Private Shared Function Click(ByVal button As String, ByRef queries As Integer) As String()
         Dim counter As New QueryCounter
         Using form As New Form1
             form.Show()
